@@ -143,7 +143,7 @@ Public Class MultiBackground
     Private Sub GetWPFillTB()
         ' Opened read-only. Also called after each wallpaper change so the text box shows the path
         ' Windows now holds.
-        RegistryDesktopBG = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel\\Desktop", False).GetValue("Wallpaper").ToString
+        RegistryDesktopBG = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", False).GetValue("Wallpaper").ToString
         TBForCurrentImg.Text = RegistryDesktopBG
     End Sub
 

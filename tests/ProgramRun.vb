@@ -1,0 +1,74 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its WindowsForms start does (My.Application.Run, which shows the My.Forms
+''' default instance) on a thread of its own, and acts on its forms from the test's thread.
+''' </summary>
+Public MustInherit Class ProgramRun
+    Implements IDisposable
+
+    Public Const DesktopKey As String = "HKEY_CURRENT_USER\Control Panel\Desktop"
+    Protected Main As Global.MultiBackground.MultiBackground
+    Private program As Thread
+
+    ''' <summary>Gives the user profile its Wallpaper value, starts the program and waits for its window.</summary>
+    Protected Sub Start(Optional wallpaper As String = "")
+        Microsoft.Win32.Registry.SetValue(DesktopKey, "Wallpaper", wallpaper)
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+        program = New Thread(Sub() Global.MultiBackground.My.MyProject.Application.Run(New String() {}))
+        program.SetApartmentState(ApartmentState.STA)
+        program.Start()
+        WaitUntil(Function()
+                      Main = Application.OpenForms.OfType(Of Global.MultiBackground.MultiBackground)().FirstOrDefault()
+                      Return Main IsNot Nothing AndAlso Main.Visible
+                  End Function)
+    End Sub
+
+    ''' <summary>Closes the main window, as File > Close does, and waits for the program to end.</summary>
+    Protected Sub Finish()
+        For Each other As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToArray()
+            OnUi(Sub() other.Close())
+        Next
+        OnUi(Sub() Main.Close())
+        Assert.True(program.Join(10000), "the program did not end")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If program IsNot Nothing AndAlso program.IsAlive Then Finish()
+    End Sub
+
+    Protected Sub OnUi(act As Action)
+        Main.Invoke(act)
+    End Sub
+
+    Protected Function OnUi(Of T)(read As Func(Of T)) As T
+        Return CType(Main.Invoke(read), T)
+    End Function
+
+    ''' <summary>Starts an action that opens a modal window and returns that window once it shows.</summary>
+    Protected Function OpenModal(act As Action) As Form
+        Main.BeginInvoke(act)
+        Dim modal As Form = Nothing
+        WaitUntil(Function()
+                      modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                      Return modal IsNot Nothing
+                  End Function)
+        Return modal
+    End Function
+
+    ''' <summary>A control or value that a Mono dialog keeps in a private field.</summary>
+    Protected Shared Function Part(Of T)(owner As Object, field As String) As T
+        Return CType(owner.GetType().GetField(field, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
+    Protected Shared Sub WaitUntil(condition As Func(Of Boolean))
+        Dim deadline = DateTime.Now.AddSeconds(20)
+        Do Until condition()
+            Assert.True(DateTime.Now < deadline, "timed out")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+End Class
