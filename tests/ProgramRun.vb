@@ -59,9 +59,23 @@ Public MustInherit Class ProgramRun
         Return modal
     End Function
 
+    ''' <summary>Picks a file in the "Load new image" dialog as a user does: its name, then Open.</summary>
+    Protected Sub ChooseImage(path As String)
+        Dim dialog = OpenModal(Sub() Main.ButLoImg.PerformClick())
+        dialog.Invoke(Sub()
+                          Part(Of ComboBox)(Main.OFDForNewImage, "fileNameComboBox").Text = path
+                          Part(Of Button)(Main.OFDForNewImage, "openSaveButton").PerformClick()
+                      End Sub)
+        WaitUntil(Function() Not dialog.Visible)
+    End Sub
+
     ''' <summary>A control or value that a Mono dialog keeps in a private field.</summary>
     Protected Shared Function Part(Of T)(owner As Object, field As String) As T
-        Return CType(owner.GetType().GetField(field, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+        Dim type = owner.GetType()
+        Do While type.GetField(field, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+            type = type.BaseType
+        Loop
+        Return CType(type.GetField(field, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
     End Function
 
     Protected Shared Sub WaitUntil(condition As Func(Of Boolean))
