@@ -14,9 +14,19 @@ Public MustInherit Class ProgramRun
     Protected Main As Global.MultiBackground.MultiBackground
     Private program As Thread
 
+    Friend Shared ReadOnly Property Settings As Global.MultiBackground.My.MySettings
+        Get
+            Return Global.MultiBackground.My.MySettings.Default
+        End Get
+    End Property
+
     ''' <summary>Gives the user profile its Wallpaper value, starts the program and waits for its window.</summary>
     Protected Sub Start(Optional wallpaper As String = "")
         Microsoft.Win32.Registry.SetValue(DesktopKey, "Wallpaper", wallpaper)
+        ' As in a new process: the stored settings are read again, and the program's first use of
+        ' My.Settings hooks their save on exit to this run.
+        Settings.Reload()
+        GetType(Global.MultiBackground.My.MySettings).GetField("addedHandler", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, False)
         IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
         program = New Thread(Sub() Global.MultiBackground.My.MyProject.Application.Run(New String() {}))
         program.SetApartmentState(ApartmentState.STA)
@@ -25,6 +35,8 @@ Public MustInherit Class ProgramRun
                       Main = Application.OpenForms.OfType(Of Global.MultiBackground.MultiBackground)().FirstOrDefault()
                       Return Main IsNot Nothing AndAlso Main.Visible
                   End Function)
+        ' Loaded once the screen information, the last thing MultiBackground_Load fills in, shows.
+        WaitUntil(Function() OnUi(Function() Main.RichTextBox1.Text) <> "")
     End Sub
 
     ''' <summary>Closes the main window, as File > Close does, and waits for the program to end.</summary>
@@ -57,6 +69,25 @@ Public MustInherit Class ProgramRun
                       Return modal IsNot Nothing
                   End Function)
         Return modal
+    End Function
+
+    ''' <summary>Clicks a control that has no PerformClick, as the mouse does.</summary>
+    Protected Sub Click(target As Control)
+        OnUi(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>A PNG of side-by-side stripes, one per colour, in the temporary folder.</summary>
+    Protected Shared Function Picture(width As Integer, height As Integer, ParamArray stripes As Color()) As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "multibackground-picture.png")
+        Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp)
+            For i = 0 To stripes.Length - 1
+                Using brush As New SolidBrush(stripes(i))
+                    g.FillRectangle(brush, width * i \ stripes.Length, 0, width \ stripes.Length + 1, height)
+                End Using
+            Next
+            bmp.Save(path, Imaging.ImageFormat.Png)
+        End Using
+        Return path
     End Function
 
     ''' <summary>Picks a file in the "Load new image" dialog as a user does: its name, then Open.</summary>

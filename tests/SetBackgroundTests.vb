@@ -5,25 +5,11 @@ Public Class SetBackgroundTests
 
     Private ReadOnly SavedPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\temporaryImageNew.png"
 
-    ''' <summary>A PNG of side-by-side stripes, one per colour, in the temporary folder.</summary>
-    Private Shared Function Picture(width As Integer, height As Integer, ParamArray stripes As Color()) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "multibackground-picture.png")
-        Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp)
-            For i = 0 To stripes.Length - 1
-                Using brush As New SolidBrush(stripes(i))
-                    g.FillRectangle(brush, width * i \ stripes.Length, 0, width \ stripes.Length + 1, height)
-                End Using
-            Next
-            bmp.Save(path, Imaging.ImageFormat.Png)
-        End Using
-        Return path
-    End Function
-
     ''' <summary>Starts the program with a fill colour, mode and screen layout, as FileOk and Set would.</summary>
     Private Function SetOnLayout(mode As Integer, width As Integer, height As Integer, minusScreens As Integer, screens As Integer, picturePath As String) As Bitmap
         OnUi(Sub()
-                 Global.MultiBackground.My.MySettings.Default.ImageBGCol = Color.Lime
-                 Global.MultiBackground.My.MySettings.Default.ImageMode = mode
+                 Settings.ImageBGCol = Color.Lime
+                 Settings.ImageMode = mode
                  Layout.TotalResolutionWidth = width
                  Layout.TotalResolutionHeight = height
                  Layout.MinusScreenBool = minusScreens
