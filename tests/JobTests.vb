@@ -1,5 +1,3 @@
-Imports ScreenNumberForm = MultiBackground.ScreenNumberForm
-
 Public Class JobTests
     Inherits ProgramRun
 

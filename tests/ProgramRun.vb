@@ -14,6 +14,13 @@ Public MustInherit Class ProgramRun
     Protected Main As Global.MultiBackground.MultiBackground
     Private program As Thread
 
+    Shared Sub New()
+        ' tests.runsettings gives the run a home of its own: it starts empty, and no other home is used.
+        Dim home = Environment.GetEnvironmentVariable("HOME")
+        If Not home.EndsWith("/multibackground-tests-home") Then Throw New InvalidOperationException("HOME is " & home & ": run the tests with tests.runsettings")
+        If IO.Directory.Exists(home) Then IO.Directory.Delete(home, True)
+    End Sub
+
     Friend Shared ReadOnly Property Settings As Global.MultiBackground.My.MySettings
         Get
             Return Global.MultiBackground.My.MySettings.Default
