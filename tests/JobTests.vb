@@ -75,7 +75,7 @@ Public Class JobTests
                           Part(Of Panel)(Main.ColorDialog1, "selectedColorPanel").BackColor = Color.Orange
                           Part(Of Button)(Main.ColorDialog1, "okButton").PerformClick()
                       End Sub)
-        WaitUntil(Function() Not dialog.Visible)
+        WaitUntil(Function() Not dialog.Modal)
         Assert.Equal(Color.Orange.ToArgb(), OnUi(Function() Main.TBTestColour.BackColor.ToArgb()))
         Finish()
         Start()
@@ -102,7 +102,7 @@ Public Class JobTests
         Start()
         Dim box = OpenModal(Sub() Main.AboutToolStripMenuItem.PerformClick())
         Assert.Contains("this little app shows you how Windows percieves your screens", Part(Of String)(box, "msgbox_text"))
-        box.Invoke(Sub() box.Close())
+        CloseModal(box)
     End Sub
 
     <Fact>

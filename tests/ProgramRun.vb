@@ -49,7 +49,7 @@ Public MustInherit Class ProgramRun
     ''' <summary>Closes the main window, as File > Close does, and waits for the program to end.</summary>
     Protected Sub Finish()
         For Each other As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToArray()
-            OnUi(Sub() other.Close())
+            CloseModal(other)
         Next
         OnUi(Sub() Main.Close())
         Assert.True(program.Join(10000), "the program did not end")
@@ -78,6 +78,12 @@ Public MustInherit Class ProgramRun
         Return modal
     End Function
 
+    ''' <summary>Closes a modal window and waits until the code that opened it goes on.</summary>
+    Protected Shared Sub CloseModal(modal As Form)
+        modal.Invoke(Sub() modal.Close())
+        WaitUntil(Function() Not modal.Modal)
+    End Sub
+
     ''' <summary>Clicks a control that has no PerformClick, as the mouse does.</summary>
     Protected Sub Click(target As Control)
         OnUi(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty}))
@@ -104,7 +110,7 @@ Public MustInherit Class ProgramRun
                           Part(Of ComboBox)(Main.OFDForNewImage, "fileNameComboBox").Text = path
                           Part(Of Button)(Main.OFDForNewImage, "openSaveButton").PerformClick()
                       End Sub)
-        WaitUntil(Function() Not dialog.Visible)
+        WaitUntil(Function() Not dialog.Modal)
     End Sub
 
     ''' <summary>A control or value that a Mono dialog keeps in a private field.</summary>

@@ -5,7 +5,7 @@ Public Class SetBackgroundTests
 
     Private ReadOnly SavedPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\temporaryImageNew.png"
 
-    ''' <summary>Starts the program with a fill colour, mode and screen layout, as FileOk and Set would.</summary>
+    ''' <summary>Sets the fill colour, image mode and screen layout, hands the picture on as FileOk does, clicks Set and returns the saved canvas.</summary>
     Private Function SetOnLayout(mode As Integer, width As Integer, height As Integer, minusScreens As Integer, screens As Integer, picturePath As String) As Bitmap
         OnUi(Sub()
                  Settings.ImageBGCol = Color.Lime
@@ -37,6 +37,9 @@ Public Class SetBackgroundTests
 
         Using saved As New Bitmap(SavedPath)
             Assert.Equal(New Size(Layout.TotalResolutionWidth, Layout.TotalResolutionHeight), saved.Size)
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, saved.RawFormat.Guid)
+            AssertColour(Color.Red, saved, saved.Width \ 4, saved.Height \ 2)
+            AssertColour(Color.Blue, saved, saved.Width * 3 \ 4, saved.Height \ 2)
         End Using
         Assert.Equal("1", Microsoft.Win32.Registry.GetValue(DesktopKey, "TileWallpaper", Nothing))
         Assert.Equal("0", Microsoft.Win32.Registry.GetValue(DesktopKey, "WallpaperStyle", Nothing))
@@ -90,8 +93,8 @@ Public Class SetBackgroundTests
              End Sub)
         Dim box = OpenModal(Sub() Main.ButSetImg.PerformClick())
         Assert.Contains("a background cannot be set", Part(Of String)(box, "msgbox_text"))
-        box.Invoke(Sub() box.Close())
-        WaitUntil(Function() Not OnUi(Function() Main.ButSetImg.Enabled))
+        CloseModal(box)
+        Assert.False(OnUi(Function() Main.ButSetImg.Enabled))
         Assert.Equal("/pictures/old.jpg", Microsoft.Win32.Registry.GetValue(DesktopKey, "Wallpaper", Nothing))
     End Sub
 End Class
