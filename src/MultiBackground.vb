@@ -20,14 +20,14 @@ Public Class MultiBackground
 
     'OPENS SCREEN NUMBERS
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles ButScreenNums.Click
-        ' Numbering forms are only hidden, never closed; a new set is created each time numbering
-        ' is shown.
+        ' Numbering forms are closed, not kept hidden, as a new set is created each time numbering
+        ' is shown. The loop runs over a copy, since closing removes a form from OpenForms.
         If CloseTheNumberingForms() = False Then
             OpenTheForms()
             ButScreenNums.Text = "Close screen numbering"
         Else
-            For Each Frm As Form In My.Application.OpenForms
-                If Frm.Name.Contains("ScreenNumberForm") Then Frm.Hide()
+            For Each Frm As Form In My.Application.OpenForms.Cast(Of Form).ToArray()
+                If Frm.Name.Contains("ScreenNumberForm") Then Frm.Close()
             Next
             ButScreenNums.Text = "Open screen numbering"
         End If
@@ -122,7 +122,7 @@ Public Class MultiBackground
             If screen.Bounds.X.ToString.Contains("-") = True Then
                 ScreenIs = "is on the left"
                 MinusScreenBool = MinusScreenBool + 1
-            ElseIf screen.Bounds.X.ToString & screen.Bounds.Y.ToString = "00" Then
+            ElseIf screen.Bounds.X = 0 Then
                 ScreenIs = "is in the middle/primary"
             Else
                 ScreenIs = "is on the right"
@@ -162,7 +162,8 @@ Public Class MultiBackground
 
     Private Sub OFDForNewImage_FileOk(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles OFDForNewImage.FileOk
         TBForLoadedImg.Text = OFDForNewImage.FileName()
-        ' Set is enabled only after a file is chosen and is disabled again after every attempt.
+        ' Set is enabled only after a file is chosen and is disabled again after every attempt
+        ' that gets as far as building the picture.
         ButSetImg.Enabled = True
     End Sub
 
@@ -179,10 +180,10 @@ Public Class MultiBackground
                 Dim SourceImage As New Bitmap(oldImage)
                 Dim ResizedImage As New Bitmap(TotalResolutionWidth, TotalResolutionHeight)
                 Dim ResizedRectangle As Rectangle
-                ' Portrait pictures are fitted to the canvas height, others to its width, keeping
-                ' the aspect ratio and drawing from the top-left corner. Example: 2000x500 on a
-                ' 3840x1080 canvas becomes 3840x960.
-                If SourceImage.Height > SourceImage.Width Then
+                ' Pictures narrower in aspect than the canvas are fitted to its height, others to
+                ' its width, keeping the aspect ratio and drawing from the top-left corner.
+                ' Example: 2000x500 on a 3840x1080 canvas becomes 3840x960.
+                If SourceImage.Width / SourceImage.Height < TotalResolutionWidth / TotalResolutionHeight Then
                     ResizedRectangle.Height = TotalResolutionHeight
                     ResizedRectangle.Width = SourceImage.Width * (TotalResolutionHeight / SourceImage.Height)
                 Else
@@ -196,6 +197,7 @@ Public Class MultiBackground
                 Graph.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
                 Graph.DrawImage(SourceImage, ResizedRectangle)
                 Graph.Dispose()
+                SourceImage.Dispose()
                 newImage = ResizedImage
             Case 2
                 Dim SourceImage As New Bitmap(oldImage)
@@ -213,6 +215,7 @@ Public Class MultiBackground
                 Graph.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
                 Graph.DrawImageUnscaled(SourceImage, ResizedPoint)
                 Graph.Dispose()
+                SourceImage.Dispose()
                 newImage = ResizedImage
             Case Else
                 Dim SourceImage As New Bitmap(oldImage)
@@ -240,12 +243,14 @@ Public Class MultiBackground
             If IO.File.Exists(ImportLocation) = True Then IO.File.Delete(ImportLocation)
         Catch Ex As Exception
             MsgBox("Error ButSetImg_Click 0: " & Ex.ToString & " Please try again.")
+            Exit Sub
         End Try
 
         Try
             IO.File.Copy(TBForLoadedImg.Text, ImportLocation)
         Catch Ex As Exception
             MsgBox("Error ButSetImg_Click 0: " & Ex.ToString & " Please try again.")
+            Exit Sub
         End Try
 
         Dim newInputImage As Image = ChangeImageForImageMode(Image.FromFile(ImportLocation))
@@ -370,6 +375,7 @@ Public Class MultiBackground
                 ' left unchanged.
                 MsgBox("Error ButSetImg_Click Else:" & Chr(13) & Chr(10) & "Due to your screen set up, a background cannot be set." & Chr(13) & Chr(10) & "Please let us know your set up and how you'd want your background so we can try and make it happen!")
         End Select
+        newInputImage.Dispose()
 
         If ImageReadyToSave = True Then
 
@@ -425,10 +431,12 @@ Public Class MultiBackground
         ' Does nothing while maximized; only the states "shrunk" and "expanded" are acted on.
         If Me.WindowState <> Windows.Forms.FormWindowState.Maximized Then
             If HeightVariableForExpand = "shrunk" Then
+                TimerForShrink.Stop()
                 TimerForExpand.Interval = 1
                 TimerForExpand.Start()
                 PictureBox1.Image = My.Resources.downbut
             ElseIf HeightVariableForExpand = "expanded" Then
+                TimerForExpand.Stop()
                 TimerForShrink.Interval = 1
                 TimerForShrink.Start()
                 PictureBox1.Image = My.Resources.rightbut

@@ -6,13 +6,12 @@ Public Class ScreenNumberForm
         ForEachOpenClose()
     End Sub
     Private Sub ForEachOpenClose()
-        For Each frm As Form In My.Application.OpenForms
-            ' Matches the designer-set Name, so every screen's number is hidden whichever one was
+        For Each frm As Form In My.Application.OpenForms.Cast(Of Form).ToArray()
+            ' Matches the designer-set Name, so every screen's number is closed whichever one was
             ' clicked.
             If frm.Name.Contains("ScreenNumberForm") Then
-                ' Hide keeps the form in OpenForms; closing it here would change the collection
-                ' while the loop is enumerating it.
-                frm.Hide()
+                ' Closing removes the form from OpenForms, so the loop runs over a copy of it.
+                frm.Close()
             End If
         Next
         My.Forms.MultiBackground.ButScreenNums.Text = "Open screen numbering"

@@ -59,6 +59,10 @@ Public Class SetBackgroundTests
         canvas = SetOnLayout(1, 400, 200, 0, 1, Picture(200, 50, Color.Red))
         AssertColour(Color.Red, canvas, 200, 50)
         AssertColour(Color.Lime, canvas, 200, 150)
+        ' A landscape picture narrower in aspect than the canvas (4:3 on 2:1) takes its height.
+        canvas = SetOnLayout(1, 400, 200, 0, 1, Picture(160, 120, Color.Red))
+        AssertColour(Color.Red, canvas, 130, 190)
+        AssertColour(Color.Lime, canvas, 350, 100)
         ' Actual size: centred, and cropped evenly when larger than the canvas.
         canvas = SetOnLayout(2, 400, 200, 0, 1, Picture(100, 50, Color.Red))
         AssertColour(Color.Red, canvas, 200, 100)
@@ -81,6 +85,28 @@ Public Class SetBackgroundTests
         AssertColour(Color.Blue, canvas, 100, 50)
         AssertColour(Color.Red, canvas, 300, 50)
         AssertColour(Color.Yellow, canvas, 500, 50)
+    End Sub
+
+    <Fact>
+    Public Sub APictureThatCannotBeCopiedLeavesTheWallpaperAlone()
+        Start("/pictures/old.jpg")
+        OnUi(Sub()
+                 Main.TBForLoadedImg.Text = "/pictures/moved-away.png"
+                 Main.ButSetImg.Enabled = True
+             End Sub)
+        Dim failure As Exception = Nothing
+        Dim box = OpenModal(Sub()
+                                Try
+                                    Main.ButSetImg.PerformClick()
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                            End Sub)
+        Assert.Contains("Please try again", Part(Of String)(box, "msgbox_text"))
+        CloseModal(box)
+        Assert.Equal("/pictures/old.jpg", OnUi(Function() Main.TBForCurrentImg.Text))
+        Assert.Equal("/pictures/old.jpg", Microsoft.Win32.Registry.GetValue(DesktopKey, "Wallpaper", Nothing))
+        Assert.Null(failure)
     End Sub
 
     <Fact>
