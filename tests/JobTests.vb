@@ -22,7 +22,7 @@ Public Class JobTests
         Assert.Empty(VisibleNumbers())
         Assert.Equal("Open screen numbering", OnUi(Function() Main.ButScreenNums.Text))
 
-        ' Clicking any one number hides them all and restores the main window's button.
+        ' Clicking any one number closes them all and restores the main window's button.
         OnUi(Sub() Main.ButScreenNums.PerformClick())
         Click(VisibleNumbers().Last().LabScreenNum)
         Assert.Empty(VisibleNumbers())

@@ -10,6 +10,8 @@ Public MustInherit Class ProgramRun
     Public Const DesktopKey As String = "HKEY_CURRENT_USER\Control Panel\Desktop"
     Protected Main As Global.MultiBackground.MultiBackground
     Private program As Thread
+    ''' <summary>What the action given to OpenModal threw: BeginInvoke would lose it.</summary>
+    Protected ModalActionFailure As Exception
 
     Shared Sub New()
         ' tests.runsettings gives the run a home of its own: it starts empty, and no other home is used.
@@ -50,6 +52,7 @@ Public MustInherit Class ProgramRun
         Next
         OnUi(Sub() Main.Close())
         Assert.True(program.Join(10000), "the program did not end")
+        Assert.Null(ModalActionFailure)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -66,7 +69,13 @@ Public MustInherit Class ProgramRun
 
     ''' <summary>Starts an action that opens a modal window and returns that window once it shows.</summary>
     Protected Function OpenModal(act As Action) As Form
-        Main.BeginInvoke(act)
+        Main.BeginInvoke(Sub()
+                             Try
+                                 act()
+                             Catch ex As Exception
+                                 ModalActionFailure = ex
+                             End Try
+                         End Sub)
         Dim modal As Form = Nothing
         WaitUntil(Function()
                       modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)

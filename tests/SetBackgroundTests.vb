@@ -94,19 +94,12 @@ Public Class SetBackgroundTests
                  Main.TBForLoadedImg.Text = "/pictures/moved-away.png"
                  Main.ButSetImg.Enabled = True
              End Sub)
-        Dim failure As Exception = Nothing
-        Dim box = OpenModal(Sub()
-                                Try
-                                    Main.ButSetImg.PerformClick()
-                                Catch ex As Exception
-                                    failure = ex
-                                End Try
-                            End Sub)
+        Dim box = OpenModal(Sub() Main.ButSetImg.PerformClick())
         Assert.Contains("Please try again", Part(Of String)(box, "msgbox_text"))
         CloseModal(box)
         Assert.Equal("/pictures/old.jpg", OnUi(Function() Main.TBForCurrentImg.Text))
         Assert.Equal("/pictures/old.jpg", Microsoft.Win32.Registry.GetValue(DesktopKey, "Wallpaper", Nothing))
-        Assert.Null(failure)
+        Assert.Null(ModalActionFailure)
     End Sub
 
     <Fact>
