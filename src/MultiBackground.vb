@@ -19,7 +19,7 @@ Public Class MultiBackground
     Public Shared HeightVariableForExpand As String
 
     'OPENS SCREEN NUMBERS
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles ButScreenNums.Click
+    Private Sub ButScreenNums_Click(sender As System.Object, e As System.EventArgs) Handles ButScreenNums.Click
         ' Numbering forms are closed, not kept hidden, as a new set is created each time numbering
         ' is shown. The loop runs over a copy, since closing removes a form from OpenForms.
         If CloseTheNumberingForms() = False Then
@@ -147,7 +147,7 @@ Public Class MultiBackground
         TBForCurrentImg.Text = RegistryDesktopBG
     End Sub
 
-    Private Sub Button1_Click_1(sender As System.Object, e As System.EventArgs) Handles ButLoImg.Click
+    Private Sub ButLoImg_Click(sender As System.Object, e As System.EventArgs) Handles ButLoImg.Click
         OFDForNewImage.RestoreDirectory = True
         OFDForNewImage.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)
         OFDForNewImage.Title = "Please open a new background, so that MultiBackground can adjust automatically for your screen(s)"
@@ -156,7 +156,7 @@ Public Class MultiBackground
         OFDForNewImage.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click_2(sender As System.Object, e As System.EventArgs) Handles ButOpenCurrent.Click
+    Private Sub ButOpenCurrent_Click(sender As System.Object, e As System.EventArgs) Handles ButOpenCurrent.Click
         Process.Start("c:\windows\system32\rundll32.exe", "C:\WINDOWS\System32\shimgvw.dll,ImageView_Fullscreen " & RegistryDesktopBG)
     End Sub
 
@@ -407,7 +407,7 @@ Public Class MultiBackground
         MsgBox("Developed primarily for Windows 7, this little app shows you how Windows percieves your screens and can set up a background to fit your multi-display set up (works best when all screens are the same resolution and horizontal)!" & Chr(13) & Chr(10) & "I saw a need for such an app when trying to sort out a desktop background for my mutli-diplay set up." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Copyright © MultiBackground - Example Software - 2012")
     End Sub
 
-    Private Sub CloseToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem1.Click
+    Private Sub CloseToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -109,7 +109,7 @@ Public Class JobTests
     Public Sub CloseEndsTheProgramAndSavesTheSettings()
         Start()
         OnUi(Sub() Main.RBBestFit.PerformClick())
-        Main.BeginInvoke(Sub() Main.CloseToolStripMenuItem1.PerformClick())
+        Main.BeginInvoke(Sub() Main.CloseToolStripMenuItem.PerformClick())
         WaitUntil(Function() Main.IsDisposed)
         Dispose()
         Settings.Reload()
