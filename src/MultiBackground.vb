@@ -22,7 +22,7 @@ Public Class MultiBackground
     Private Sub ButScreenNums_Click(sender As System.Object, e As System.EventArgs) Handles ButScreenNums.Click
         ' Numbering forms are closed, not kept hidden, as a new set is created each time numbering
         ' is shown. The loop runs over a copy, since closing removes a form from OpenForms.
-        If CloseTheNumberingForms() = False Then
+        If NumberingFormsAreVisible() = False Then
             OpenTheForms()
             ButScreenNums.Text = "Close screen numbering"
         Else
@@ -51,11 +51,9 @@ Public Class MultiBackground
     End Sub
 
     ''' <summary>
-    ''' Returns True when at least one form whose Name contains ScreenNumberForm is visible. It
-    ''' neither hides nor closes anything.
+    ''' Returns True when at least one form whose Name contains ScreenNumberForm is visible.
     ''' </summary>
-    Private Function CloseTheNumberingForms()
-        Dim test As Boolean = False
+    Private Function NumberingFormsAreVisible()
         Dim count As Integer = 0
         For Each Frm As Form In My.Application.OpenForms
             If Frm.Name.Contains("ScreenNumberForm") Then
@@ -64,8 +62,7 @@ Public Class MultiBackground
                 End If
             End If
         Next
-        If count >= 1 Then test = True
-        Return test
+        Return count >= 1
     End Function
 
     Private Sub MultiBackground_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
