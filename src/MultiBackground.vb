@@ -14,7 +14,7 @@ Public Class MultiBackground
     ''' Adds 1 per screen left of the primary and 4 per screen above it; set in
     ''' MultiBackground_Load.
     ''' </summary>
-    Public Shared MinusScreenBool As Integer
+    Public Shared MinusScreenLayout As Integer
     Public Shared ScreenCount As Integer
     Public Shared HeightVariableForExpand As String
 
@@ -99,7 +99,7 @@ Public Class MultiBackground
 
         ButSetImg.Enabled = False
         ' These shared fields are reset because the loop below accumulates into them.
-        MinusScreenBool = 0
+        MinusScreenLayout = 0
         ScreenCount = 0
         HeightVariableForExpand = "shrunk"
 
@@ -118,14 +118,14 @@ Public Class MultiBackground
             ' lies left of the primary and a negative Y means above it.
             If screen.Bounds.X.ToString.Contains("-") = True Then
                 ScreenIs = "is on the left"
-                MinusScreenBool = MinusScreenBool + 1
+                MinusScreenLayout = MinusScreenLayout + 1
             ElseIf screen.Bounds.X = 0 Then
                 ScreenIs = "is in the middle/primary"
             Else
                 ScreenIs = "is on the right"
             End If
             If screen.Bounds.Y.ToString.Contains("-") = True Then
-                MinusScreenBool = MinusScreenBool + 4
+                MinusScreenLayout = MinusScreenLayout + 4
             End If
             CombinedScreenMetrics = CombinedScreenMetrics & "Screen " & screen.DeviceName.Replace("\\.\DISPLAY", "") & " " & ScreenIs & " at " & screen.Bounds.X & "px," & screen.Bounds.Y & "px and has a ratio of: 1:" & (screen.Bounds.Width / screen.Bounds.Height).ToString("N3") & Chr(13) & Chr(10)
         Next
@@ -253,10 +253,10 @@ Public Class MultiBackground
         Dim newInputImage As Image = ChangeImageForImageMode(Image.FromFile(ImportLocation))
 
         Dim ImageReadyToSave As Boolean
-        ' MinusScreenBool picks the layout. 0 means no screen lies left of or above the primary. 1
+        ' MinusScreenLayout picks the layout. 0 means no screen lies left of or above the primary. 1
         ' or 2 means that many screens lie to its left. Any screen above adds 4, which falls
         ' through to Case Else.
-        Select Case MinusScreenBool
+        Select Case MinusScreenLayout
             Case 1
                 Try
 

@@ -12,7 +12,7 @@ Public Class SetBackgroundTests
                  Settings.ImageMode = mode
                  Layout.TotalResolutionWidth = width
                  Layout.TotalResolutionHeight = height
-                 Layout.MinusScreenBool = minusScreens
+                 Layout.MinusScreenLayout = minusScreens
                  Layout.ScreenCount = screens
                  Main.TBForLoadedImg.Text = picturePath
                  Main.ButSetImg.Enabled = True
@@ -106,7 +106,7 @@ Public Class SetBackgroundTests
     Public Sub AScreenAboveThePrimaryLeavesTheWallpaperAlone()
         Start("/pictures/old.jpg")
         OnUi(Sub()
-                 Layout.MinusScreenBool = 4
+                 Layout.MinusScreenLayout = 4
                  Main.TBForLoadedImg.Text = Picture(40, 20, Color.Red)
                  Main.ButSetImg.Enabled = True
              End Sub)
