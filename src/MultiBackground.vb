@@ -232,7 +232,7 @@ Public Class MultiBackground
         ' copy keeps the same file type.
         FileExtension = TBForLoadedImg.Text.Substring(TBForLoadedImg.Text.LastIndexOf("."), TBForLoadedImg.Text.Length - TBForLoadedImg.Text.LastIndexOf("."))
 
-        Dim ImportLocation As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData).ToString & "\temporaryImage" & FileExtension
+        Dim ImportLocation As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\temporaryImage" & FileExtension
 
         Try
             ' File.Copy without the overwrite flag throws when the target exists, so an earlier
@@ -292,7 +292,7 @@ Public Class MultiBackground
                     Graph2.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                     Graph2.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                     Graph2.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-                    Graph2.DrawImage(SourceImage, Int32.Parse(CStr(TotalResolutionWidth - XCorrection)), 0, TotalResolutionWidth, TotalResolutionHeight)
+                    Graph2.DrawImage(SourceImage, TotalResolutionWidth - XCorrection, 0, TotalResolutionWidth, TotalResolutionHeight)
                     Graph2.Dispose()
 
                     SourceImage.Dispose()
@@ -332,7 +332,7 @@ Public Class MultiBackground
                     Graph2.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                     Graph2.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                     Graph2.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-                    Graph2.DrawImage(SourceImage, Int32.Parse(CStr(TotalResolutionWidth - XCorrection)), 0, TotalResolutionWidth, TotalResolutionHeight)
+                    Graph2.DrawImage(SourceImage, TotalResolutionWidth - XCorrection, 0, TotalResolutionWidth, TotalResolutionHeight)
                     Graph2.Dispose()
 
                     SourceImage.Dispose()
