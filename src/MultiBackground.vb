@@ -46,7 +46,7 @@ Public Class MultiBackground
             Dim LS As Label = SF.Controls.Item("LabScreenNum")
             ' DeviceName looks like \\.\DISPLAY2, so only the number is kept, followed by the
             ' screen's origin, e.g. "2" then "-1920,0".
-            LS.Text = screen.DeviceName.Replace("\\.\DISPLAY", "") & Chr(13) & Chr(10) & screen.Bounds.X & "," & screen.Bounds.Y
+            LS.Text = screen.DeviceName.Replace("\\.\DISPLAY", "") & vbCrLf & screen.Bounds.X & "," & screen.Bounds.Y
         Next
     End Sub
 
@@ -127,13 +127,13 @@ Public Class MultiBackground
             If screen.Bounds.Y.ToString.Contains("-") = True Then
                 MinusScreenLayout = MinusScreenLayout + 4
             End If
-            CombinedScreenMetrics = CombinedScreenMetrics & "Screen " & screen.DeviceName.Replace("\\.\DISPLAY", "") & " " & ScreenIs & " at " & screen.Bounds.X & "px," & screen.Bounds.Y & "px and has a ratio of: 1:" & (screen.Bounds.Width / screen.Bounds.Height).ToString("N3") & Chr(13) & Chr(10)
+            CombinedScreenMetrics = CombinedScreenMetrics & "Screen " & screen.DeviceName.Replace("\\.\DISPLAY", "") & " " & ScreenIs & " at " & screen.Bounds.X & "px," & screen.Bounds.Y & "px and has a ratio of: 1:" & (screen.Bounds.Width / screen.Bounds.Height).ToString("N3") & vbCrLf
         Next
         TotalResolutionWidth = CombinedResolutionWidth
         TotalResolutionHeight = CombinedResolutionHeight
 
         ' Example: 3200 / 1080 gives a ratio of 1:2.9630.
-        RichTextBox1.Text = "Total width: " & CombinedResolutionWidth.ToString & "px" & Chr(13) & Chr(10) & "Heighest screen: " & CombinedResolutionHeight.ToString & "px" & Chr(13) & Chr(10) & "Total screens ratio: 1:" & (CombinedResolutionWidth / CombinedResolutionHeight).ToString("N4") & Chr(13) & Chr(10) & Chr(13) & Chr(10) & CombinedScreenMetrics
+        RichTextBox1.Text = "Total width: " & CombinedResolutionWidth.ToString & "px" & vbCrLf & "Heighest screen: " & CombinedResolutionHeight.ToString & "px" & vbCrLf & "Total screens ratio: 1:" & (CombinedResolutionWidth / CombinedResolutionHeight).ToString("N4") & vbCrLf & vbCrLf & CombinedScreenMetrics
 
     End Sub
 
@@ -370,7 +370,7 @@ Public Class MultiBackground
             Case Else
                 ' ImageReadyToSave stays False here, so nothing is applied and the wallpaper is
                 ' left unchanged.
-                MsgBox("Error ButSetImg_Click Else:" & Chr(13) & Chr(10) & "Due to your screen set up, a background cannot be set." & Chr(13) & Chr(10) & "Please let us know your set up and how you'd want your background so we can try and make it happen!")
+                MsgBox("Error ButSetImg_Click Else:" & vbCrLf & "Due to your screen set up, a background cannot be set." & vbCrLf & "Please let us know your set up and how you'd want your background so we can try and make it happen!")
         End Select
         newInputImage.Dispose()
 
@@ -389,7 +389,7 @@ Public Class MultiBackground
                 GetWPFillTB()
 
             Catch Ex As Exception
-                MsgBox("Error ButSetImg_Click Save:" & Chr(13) & Chr(10) & "An error occurred, please try again. Alternatively, try right clicking the application and running as Administrator.")
+                MsgBox("Error ButSetImg_Click Save:" & vbCrLf & "An error occurred, please try again. Alternatively, try right clicking the application and running as Administrator.")
             End Try
 
         End If
@@ -401,7 +401,7 @@ Public Class MultiBackground
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, _
                                            ByVal e As System.EventArgs) _
                                        Handles AboutToolStripMenuItem.Click
-        MsgBox("Developed primarily for Windows 7, this little app shows you how Windows percieves your screens and can set up a background to fit your multi-display set up (works best when all screens are the same resolution and horizontal)!" & Chr(13) & Chr(10) & "I saw a need for such an app when trying to sort out a desktop background for my mutli-diplay set up." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Copyright © MultiBackground - Example Software - 2012")
+        MsgBox("Developed primarily for Windows 7, this little app shows you how Windows percieves your screens and can set up a background to fit your multi-display set up (works best when all screens are the same resolution and horizontal)!" & vbCrLf & "I saw a need for such an app when trying to sort out a desktop background for my mutli-diplay set up." & vbCrLf & vbCrLf & "Copyright © MultiBackground - Example Software - 2012")
     End Sub
 
     Private Sub CloseToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
