@@ -6,13 +6,13 @@ Public Class SetBackgroundTests
     Private ReadOnly SavedPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\temporaryImageNew.png"
 
     ''' <summary>Sets the fill colour, image mode and screen layout, hands the picture on as FileOk does, clicks Set and returns the saved canvas.</summary>
-    Private Function SetOnLayout(mode As Integer, width As Integer, height As Integer, minusScreens As Integer, screens As Integer, picturePath As String) As Bitmap
+    Private Function SetOnLayout(mode As Integer, width As Integer, height As Integer, minusScreenLayout As Integer, screens As Integer, picturePath As String) As Bitmap
         OnUi(Sub()
                  Settings.ImageBGCol = Color.Lime
                  Settings.ImageMode = mode
                  Layout.TotalResolutionWidth = width
                  Layout.TotalResolutionHeight = height
-                 Layout.MinusScreenLayout = minusScreens
+                 Layout.MinusScreenLayout = minusScreenLayout
                  Layout.ScreenCount = screens
                  Main.TBForLoadedImg.Text = picturePath
                  Main.ButSetImg.Enabled = True
